@@ -349,11 +349,11 @@ Public Class FormCOLETOR
     End Sub
 
     Private Sub BT_ENVIAR0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BT_ENVIAR0.Click
-        FormENVIAR0.Show()
+        FormENVIAR.Show()
     End Sub
 
     Private Sub BT_ENVIAR1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BT_ENVIAR1.Click
-        FormENVIAR1.Show()
+        FormENVIAR.Show()
     End Sub
 
     Private Sub BT_VIDEO_Click(sender As Object, e As EventArgs) Handles BT_VIDEO.Click
@@ -363,7 +363,7 @@ Public Class FormCOLETOR
     End Sub
 
     Private Sub BT_ENVIAR2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BT_ENVIAR2.Click
-        FormENVIAR2.Show()
+        FormENVIAR.Show()
     End Sub
 
     Private Sub BT_SAIR_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles BT_SAIR.MouseHover

@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class FormRECEBER2
+Partial Class FormRECEBER
     Inherits System.Windows.Forms.Form
 
     'Form overrides dispose to clean up the component list.
@@ -69,7 +69,7 @@ Partial Class FormRECEBER2
         Me.BT_TESTAR.TabIndex = 6
         Me.BT_TESTAR.UseVisualStyleBackColor = False
         '
-        'FormRECEBER2
+        'FormRECEBER
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(9.0!, 16.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
@@ -79,7 +79,7 @@ Partial Class FormRECEBER2
         Me.Controls.Add(Me.RTB)
         Me.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Margin = New System.Windows.Forms.Padding(4)
-        Me.Name = "FormRECEBER2"
+        Me.Name = "FormRECEBER"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "COLETOR2000"
         Me.TopMost = True

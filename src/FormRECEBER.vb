@@ -1,12 +1,12 @@
 Imports System.IO.Ports
-Public Class FormRECEBER2
+Public Class FormRECEBER
     Private myPort As Array
     ''' <summary>
     ''' Matches the ReceivedText signature so that method can re-invoke itself on the UI thread.
     ''' </summary>
     Delegate Sub SetTextCallback(ByVal [text] As String)
     '
-    Private Sub FormRECEBER2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FormRECEBER_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Shows this form before connecting, because SUB_CONECTAR opens a modal dialog and the
         ' form would otherwise stay hidden until it closed.
         Me.Show()
