@@ -22,11 +22,20 @@ Partial Class FormENVIAR
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.RTB = New System.Windows.Forms.RichTextBox()
         Me.SuspendLayout()
+        '
+        'RTB
+        '
+        Me.RTB.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.RTB.Name = "RTB"
+        Me.RTB.TabIndex = 0
+        Me.RTB.Text = ""
         '
         'FormENVIAR
         '
         Me.ClientSize = New System.Drawing.Size(284, 261)
+        Me.Controls.Add(Me.RTB)
         Me.Name = "FormENVIAR"
         Me.ResumeLayout(False)
 

@@ -29,6 +29,30 @@ Friend NotInheritable Class Windows
         Clock.Start()
     End Sub
 
+    ''' <summary>
+    ''' Shows the main window's default instance, the one that the other windows read.
+    ''' </summary>
+    Public Function Main() As FormCOLETOR
+        Forms.FormCOLETOR.Show()
+        Return Forms.FormCOLETOR
+    End Function
+
+    ''' <summary>
+    ''' The program's default form instances.
+    ''' </summary>
+    Public Shared ReadOnly Property Forms As Global.COLETOR2000.My.MyProject.MyForms
+        Get
+            Return Global.COLETOR2000.My.MyProject.Forms
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Raises the control's Click event, as a press of the button does, hidden or not.
+    ''' </summary>
+    Public Shared Sub Press(button As Control)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(button, {EventArgs.Empty})
+    End Sub
+
     Public Function Setting(name As String) As Object
         Using key = Registry.CurrentUser.OpenSubKey(IDEREG)
             Return key.GetValue(name)
@@ -52,6 +76,7 @@ Friend NotInheritable Class Windows
         Clock.Dispose()
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
             f.Close()
+            f.Dispose()
         Next
     End Sub
 
