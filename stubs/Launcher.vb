@@ -7,6 +7,8 @@
 Module Launcher
 
     Private WithEvents Clock As New Timer With {.Interval = 100}
+    Private ReadOnly Raise As MethodInfo = GetType(SerialPort).GetMethod("OnDataReceived", BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {GetType(SerialDataReceivedEventArgs)}, Nothing)
+    Private ReadOnly Chars As Object = Activator.CreateInstance(GetType(SerialDataReceivedEventArgs), BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {SerialData.Chars}, Nothing)
 
     Sub Main()
         Clock.Start()
@@ -16,13 +18,11 @@ Module Launcher
     Private Sub Clock_Tick(sender As Object, e As EventArgs) Handles Clock.Tick
         Clock.Stop()
         Try
-            Dim raise = GetType(SerialPort).GetMethod("OnDataReceived", BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {GetType(SerialDataReceivedEventArgs)}, Nothing)
-            Dim chars = Activator.CreateInstance(GetType(SerialDataReceivedEventArgs), BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {SerialData.Chars}, Nothing)
             For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
                 For Each field In f.GetType().GetFields(BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance)
                     Dim port = TryCast(field.GetValue(f), SerialPort)
                     Try
-                        If port IsNot Nothing AndAlso port.IsOpen AndAlso port.BytesToRead > 0 Then raise.Invoke(port, {chars})
+                        If port IsNot Nothing AndAlso port.IsOpen AndAlso port.BytesToRead > 0 Then Raise.Invoke(port, {Chars})
                     Catch hungUp As IO.IOException
                         ' The other end of the line has gone (the station stand-in ended): nothing to read.
                     End Try
