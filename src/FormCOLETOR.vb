@@ -46,8 +46,9 @@ Public Class FormCOLETOR
         Try
             NOMEARQDWG = K_IDEREG.GetValue("NOMEARQDWG", "").ToString
             ' Drops the last four characters, the extension. "OBRA.DWG" gives "OBRA", and the
-            ' lines below then make "OBRA.DAT", "OBRA.DET" and so on.
-            NOMEARQ = Mid(NOMEARQDWG, 1, Len(NOMEARQDWG) - 4)
+            ' lines below then make "OBRA.DAT", "OBRA.DET" and so on. The empty name that every
+            ' close stores gives "", so the stored choices below are still read.
+            NOMEARQ = Mid(NOMEARQDWG, 1, Math.Max(Len(NOMEARQDWG) - 4, 0))
             VVCADWIN = K_IDEREG.GetValue("CADWIN", "CAD").ToString
             NOMEARQDAT = NOMEARQ & ".DAT"
             NOMEARQDET = NOMEARQ & ".DET"
@@ -59,6 +60,7 @@ Public Class FormCOLETOR
             ' Default 5 indexes XLTAXA(5), which is "9600".
             ITAXA = CInt(K_IDEREG.GetValue("ITAXA", 5))
             ITARQ = CInt(K_IDEREG.GetValue("ITARQ", 0))
+            K_IDEREG.Close()
         Catch
             NOMEARQDWG = ""
             VVCADWIN = "WIN"

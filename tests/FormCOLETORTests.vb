@@ -49,7 +49,7 @@ Public Class FormCOLETORTests
     End Sub
 
     <Fact>
-    Public Sub BaudAndFormatAreKeptForALaterStartWithADrawingName()
+    Public Sub BaudAndFormatAreKeptForALaterStartWithOrWithoutADrawingName()
         Using w As New Windows()
             Dim main = w.Main()
             main.CBTAXA.SelectedIndex = 7
@@ -59,9 +59,9 @@ Public Class FormCOLETORTests
             main = w.Main()
             Assert.Equal({"38400", "SSS-MED(.TXT)"}, {main.CBTAXA.Text, main.CBTARQ.Text})
             main.Close()
-            ' Closing cleared the drawing name, so Load's Catch gives the defaults.
+            ' Closing cleared the drawing name; the choices stay.
             main = w.Main()
-            Assert.Equal({"9600", "GTS-MED(.RAW)"}, {main.CBTAXA.Text, main.CBTARQ.Text})
+            Assert.Equal({"38400", "SSS-MED(.TXT)"}, {main.CBTAXA.Text, main.CBTARQ.Text})
         End Using
     End Sub
 
