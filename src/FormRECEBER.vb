@@ -86,12 +86,14 @@ Public Class FormRECEBER
     Private Sub ReceivedText(ByVal text As String)
         If RTB.InvokeRequired Then
             Dim x As New SetTextCallback(AddressOf ReceivedText)
-            ' Invoke blocks the serial thread until the text has been handled on the UI thread.
-            Me.Invoke(x, New Object() {(text)})
+            ' BeginInvoke queues the text for the UI thread without blocking the serial thread, so
+            ' SerialPort1.Close on the UI thread does not wait on it.
+            Me.BeginInvoke(x, New Object() {(text)})
         Else
-            ' Chr(26) marks the end of transmission, and the chunk that contains it is not
+            ' Chr(26) marks the end of transmission; the part of the chunk before it is still
             ' appended.
             If InStr(text, Chr(26)) > 0 Then
+                RTB.Text &= Split(text, Chr(26))(0)
                 MsgBox("FIM DA TRANSMISSÃO!")
             Else
                 RTB.Text &= text
@@ -116,7 +118,10 @@ Public Class FormRECEBER
             SaveFileDialog1.Title = "Selecione Arquivo..."
             SaveFileDialog1.Filter = "Arquivo de Coletor2000 (*." & X1 & ") |*." & X1
             SaveFileDialog1.FileName = NOMEARQ & "-" & XLNARQ(ITARQ)
-            SaveFileDialog1.ShowDialog()
+            If SaveFileDialog1.ShowDialog() <> DialogResult.OK Then
+                NOMEARQ = ""
+                Exit Sub
+            End If
 
             'Atribui e pega o path onde o arquivo foi salvo
             NOMEARQDET = SaveFileDialog1.FileName

@@ -48,7 +48,7 @@ Public Class FormRECEBERTests
             received.Invoke(receiver, {"_+1 0001"})
             received.Invoke(receiver, {"0.000" & vbLf})
             received.Invoke(receiver, {"END" & Chr(26)})
-            Assert.Equal("_+1 00010.000" & vbLf, receiver.RTB.Text)
+            Assert.Equal("_+1 00010.000" & vbLf & "END", receiver.RTB.Text)
             Assert.Equal({"FIM DA TRANSMISSÃO!"}, w.Messages)
         End Using
     End Sub
@@ -59,7 +59,7 @@ Public Class FormRECEBERTests
         Using w As New Windows(Sub(f)
                                    If TypeOf f Is FormCOLETOR OrElse TypeOf f Is FormRECEBER Then Return
                                    dialog = {Windows.Forms.FormRECEBER.SaveFileDialog1.Filter, Windows.Forms.FormRECEBER.SaveFileDialog1.FileName}
-                                   f.Close()
+                                   Windows.Press(f.AcceptButton)
                                End Sub, settings:={"NOMEARQDWG", "OBRA.DWG"})
             Try
                 Dim receiver = FormRECEBERTests.Receiver(w, 0, 0)
@@ -78,11 +78,12 @@ Public Class FormRECEBERTests
                 w.Messages.Clear()
                 Windows.Press(receiver.BT_VOLTAR)
                 Assert.Equal({"Arquivo de Coletor2000 (*.DAT) |*.DAT", "DADOS-GSI.DAT"}, dialog)
-                Assert.Equal("110001+0000000A", IO.File.ReadAllText("DADOS-GSI.DAT"))
+                Assert.Equal("DADOS-GSI.DAT", IO.Path.GetFileName(NOMEARQDET))
+                Assert.Equal("110001+0000000A", IO.File.ReadAllText(NOMEARQDET))
                 Assert.Contains("-LEICA", w.Messages(0))
             Finally
                 IO.File.Delete("OBRA-GTS-MED.RAW")
-                IO.File.Delete("DADOS-GSI.DAT")
+                IO.File.Delete(NOMEARQDET)
             End Try
         End Using
     End Sub
