@@ -88,7 +88,7 @@ Public Class FormRECEBER
             Dim x As New SetTextCallback(AddressOf ReceivedText)
             ' BeginInvoke queues the text for the UI thread without blocking the serial thread, so
             ' SerialPort1.Close on the UI thread does not wait on it.
-            Me.BeginInvoke(x, New Object() {(text)})
+            Me.BeginInvoke(x, New Object() {text})
         Else
             ' Chr(26) marks the end of transmission; the part of the chunk before it is still
             ' appended.
@@ -165,9 +165,7 @@ Public Class FormRECEBER
     '
     '*************************************************************************************************
     Private Sub BT_TESTAR_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BT_TESTAR.Click
-        Dim texto As String
         Dim arq As String = ""
-        Dim expectedFileContents As String
         '
         If IEQUIPA = 0 Then
             If ITARQ = 0 Then arq = "D:\TT-TOPOCAD2000V12\X-LSP\01COLETOR\TESTES-TOPCON-GTS-235W\TESTE-TOPCON-GTS-MED.RAW"
@@ -190,10 +188,8 @@ Public Class FormRECEBER
         End If
         '
         If My.Computer.FileSystem.FileExists(arq) = True Then
-            expectedFileContents = My.Computer.FileSystem.ReadAllText(arq)
-            texto = expectedFileContents
             ' Replaces the box's content rather than appending, unlike ReceivedText.
-            RTB.Text = texto
+            RTB.Text = My.Computer.FileSystem.ReadAllText(arq)
             RTB.SelectionStart = RTB.TextLength
             RTB.ScrollToCaret()
         Else
