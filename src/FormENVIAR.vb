@@ -14,19 +14,16 @@ Public Class FormENVIAR
             ' Builds a settings string in the form rate,parity letter,data bits,stop bits, e.g.
             ' "9600", "n-Nenhuma(None)", "8", "1" gives "9600,n,8,1".
             fs = {tx, ",", Mid(pt, 1, 1), ",", bt, ",", pa}
-            Dim sujo As String
-            sujo = fs(0) & fs(1) & fs(2) & fs(3) & fs(4) & fs(5) & fs(6)
+            Dim parametros As String
+            parametros = fs(0) & fs(1) & fs(2) & fs(3) & fs(4) & fs(5) & fs(6)
         Catch
             MsgBox("*** PORTA NÃO ABERTA! ***")
         End Try
         '
-        Dim caracter = ""
         ' Appends 1000 "1" characters, moving the caret after each so the box keeps scrolling to
         ' the end.
         For I = 1 To 1000
-            caracter = "1"
-
-            RTB.AppendText(caracter)
+            RTB.AppendText("1")
             RTB.SelectionStart = RTB.TextLength
             RTB.ScrollToCaret()
         Next I
