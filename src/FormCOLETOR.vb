@@ -267,8 +267,8 @@ Public Class FormCOLETOR
         End If
 
 
-        ' No serial ports were found. The receive window then opens only when VVV equals one of
-        ' the two values tested below.
+        ' With no serial port found, the receive window opens only when VVV equals one of the two
+        ' values tested in the Else branch.
         If CBPORTA.Items.Count > 0 Then '------------------------------------------
 
             ' TopMost is cleared here and never set back in this method, so the form stays
